@@ -6,6 +6,6 @@ dotnet build || exit 1
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 status=0
 for tests in */tests/bin/Debug/net48/*.Tests.dll; do
-    mono "$runner" "$tests" -parallel none || status=1
+    mono "$runner" "$tests" -parallel none -noshadow || status=1
 done
 exit $status

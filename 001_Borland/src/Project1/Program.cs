@@ -1,0 +1,11 @@
+namespace Project1
+{
+    static class Program
+    {
+        [System.STAThread]
+        static void Main()
+        {
+            Unit.Project1();
+        }
+    }
+}
