@@ -231,7 +231,7 @@ Public Class frmMain
     Private Function GetByteArray(ByVal StartIndex As Integer, ByVal intLength As Integer) As Double()
         ' Получаем массив байт для дешифровки кода. Да бы тяжелая жизнь. :)
         Dim decr As String = "Getting an array of random bytes... Why?? :)"
-        Dim bytes(intLength) As Double
+        Dim bytes(Math.Max(intLength, 1)) As Double   ' Room for bytes(1) when the string is empty.
         If StartIndex > 0 Then
             ' Можно потрошить жизнь каждый раз по другому. :)
             bytes(1) = Rnd(bytes(0) - StartIndex)
