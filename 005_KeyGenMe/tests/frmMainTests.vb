@@ -108,7 +108,6 @@ Public Class frmMainTests
     <InlineData("abc352441C3")>    ' the wrong CRC
     <InlineData("abc352441C2")>    ' abc's CRC, which fails the mask reversed
     Public Sub CheckCodeCRCRefuses(code As String)
-        Dim form As New frmMain()
-        Assert.Equal(False, Run(form, "CheckCodeCRC", code))
+        Assert.Equal(False, Run(New frmMain(), "CheckCodeCRC", code))
     End Sub
 End Class
