@@ -34,6 +34,13 @@ public class Project1Tests
         Assert.Equal("&Ok", ok);
     }
 
+    [Fact]
+    public void TypeInfoGivesAClassItsOwnMetaInstance()
+    {
+        Assert.Same(TWinForm.Meta.Instance, Borland.Delphi.System.Unit.TypeInfo(typeof(TWinForm).TypeHandle));
+        Assert.Same(TWinForm.Meta.Instance, Borland.Delphi.System.Unit.TypeInfo(typeof(TWinForm.Meta).TypeHandle));
+    }
+
     // Totals worked out apart from the code: the hash of the text, plus the hash of that total's digits.
     [Theory]
     [InlineData("", 284632240u)]

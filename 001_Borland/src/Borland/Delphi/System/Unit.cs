@@ -62,9 +62,9 @@ namespace Borland.Delphi.System
 				Type LMetaType = Type.GetTypeFromHandle(ATypeHandle);
 				LType = LMetaType;
 				if (!LType.IsSubclassOf(typeof(TMetaObject)))
-					LType = LType.GetNestedType("@Meta" + LType.Name, BindingFlags.Public | BindingFlags.NonPublic);
+					LType = LType.GetNestedType("Meta", BindingFlags.Public | BindingFlags.NonPublic);
 				if (LType != null)
-					result = LType.GetField("@Instance").GetValue(null) as TMetaObject;
+					result = LType.GetField("Instance").GetValue(null) as TMetaObject;
 				else
 				{
 					LType = LMetaType.BaseType;
