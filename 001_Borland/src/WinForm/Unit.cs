@@ -1,16 +1,6 @@
 using System;
 using System.Windows.Forms;
 
-namespace Borland.Vcl.Windows
-{
-	public class HWND : Borland.Delphi.System.TUniqueTypeModifier {
-		public static System.Type GetImplType() { return typeof(uint); }
-		public HWND()
-		{
-		}
-	}
-}
-
 namespace WinForm
 {
 	#region Module WinForm

@@ -1,0 +1,9 @@
+namespace Borland.Vcl.Windows
+{
+	public class HWND : Borland.Delphi.System.TUniqueTypeModifier {
+		public static System.Type GetImplType() { return typeof(uint); }
+		public HWND()
+		{
+		}
+	}
+}
