@@ -54,13 +54,13 @@ namespace WinForm
 			// hash adds into the static key instead of returning a value, so a second click
 			// without this reset would start from the previous total.
 			Unit.key = 0;
-			uint string1 = 0xbf2f117f;
+			uint expected = 0xbf2f117f;
 			Unit.hash(TextBox1.Text);
 			// The second pass hashes the decimal digits of the first total and adds to it, so the
 			// result is the first total plus the hash of its own text.
 			Unit.hash(Unit.key.ToString());
 			
-			if (Unit.key == string1)
+			if (Unit.key == expected)
 				Borland.Vcl.Windows.Unit.MessageBoxA(0, "congrats", "nice", 0);
 			else
 				Borland.Vcl.Windows.Unit.MessageBoxA(0, "sorry", "nope", 0);

@@ -19,9 +19,9 @@ namespace WinForm
 			{
 				uint id;
 				
-				var h = (uint)0;
-				var len = (uint)text.Length;
-				var i = (uint)1;
+				uint h = 0;
+				uint len = (uint)text.Length;
+				uint i = 1;
 				
 				if (len >= i)
 				{

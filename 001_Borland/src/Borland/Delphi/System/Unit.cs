@@ -118,7 +118,7 @@ namespace Borland.Delphi.System
 		{
 			int result = 0;
 			if (Dest != null)
-				result = Dest == null ? 0 : Dest.Length;
+				result = Dest.Length;
 			
 			return result;
 		}
